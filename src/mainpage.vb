@@ -11,7 +11,7 @@ Public Class mainpage
     Private cut As New class_cut_txt()
 
     Private Sub mainpage_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Application.Exit()
+        If e.CloseReason <> CloseReason.ApplicationExitCall Then Application.Exit()
     End Sub
 
     Private Sub mainpage_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -129,6 +129,7 @@ Public Class mainpage
         MyNodes = MyXMLDoc.SelectNodes("pat/item")
         'read node data and add to listview
         For Each Mynode In MyNodes
+            pathologist = ""
             spno = Mynode.SelectSingleNode("spno").InnerText
             fullname = Mynode.SelectSingleNode("fname1").InnerText & " " & Mynode.SelectSingleNode("fname2").InnerText & "  " & Mynode.SelectSingleNode("fname3").InnerText
             hosname = Mynode.SelectSingleNode("hosname").InnerText
@@ -194,6 +195,7 @@ Public Class mainpage
         MyNodes = MyXMLDoc.SelectNodes("pat/item")
         'read node data and add to listview
         For Each Mynode In MyNodes
+            pathologist = ""
             spno = Mynode.SelectSingleNode("spno").InnerText
             fullname = Mynode.SelectSingleNode("fname1").InnerText & " " & Mynode.SelectSingleNode("fname2").InnerText & "  " & Mynode.SelectSingleNode("fname3").InnerText
             hosname = Mynode.SelectSingleNode("hosname").InnerText
@@ -254,6 +256,7 @@ Public Class mainpage
         MyNodes = MyXMLDoc.SelectNodes("pat/item")
         'read node data and add to listview
         For Each Mynode In MyNodes
+            pathologist = ""
             spno = Mynode.SelectSingleNode("spno").InnerText
             fullname = Mynode.SelectSingleNode("fname1").InnerText & " " & Mynode.SelectSingleNode("fname2").InnerText & "  " & Mynode.SelectSingleNode("fname3").InnerText
             hosname = Mynode.SelectSingleNode("hosname").InnerText
@@ -437,6 +440,7 @@ Public Class mainpage
         MyNodes = MyXMLDoc.SelectNodes("pat/item")
         'read node data and add to listview
         For Each Mynode In MyNodes
+            pathologist = ""
             spno = Mynode.SelectSingleNode("spno").InnerText
             fullname = Mynode.SelectSingleNode("fname1").InnerText & " " & Mynode.SelectSingleNode("fname2").InnerText & "  " & Mynode.SelectSingleNode("fname3").InnerText
             hosname = Mynode.SelectSingleNode("hosname").InnerText
@@ -498,6 +502,7 @@ Public Class mainpage
         MyNodes = MyXMLDoc.SelectNodes("pat/item")
         'read node data and add to listview
         For Each Mynode In MyNodes
+            pathologist = ""
             spno = Mynode.SelectSingleNode("spno").InnerText
             fullname = Mynode.SelectSingleNode("fname1").InnerText & " " & Mynode.SelectSingleNode("fname2").InnerText & "  " & Mynode.SelectSingleNode("fname3").InnerText
             hosname = Mynode.SelectSingleNode("hosname").InnerText
@@ -559,6 +564,7 @@ Public Class mainpage
         MyNodes = MyXMLDoc.SelectNodes("pat/item")
         'read node data and add to listview
         For Each Mynode In MyNodes
+            pathologist = ""
             spno = Mynode.SelectSingleNode("spno").InnerText
             fullname = Mynode.SelectSingleNode("fname1").InnerText & " " & Mynode.SelectSingleNode("fname2").InnerText & "  " & Mynode.SelectSingleNode("fname3").InnerText
             hosname = Mynode.SelectSingleNode("hosname").InnerText
@@ -695,7 +701,7 @@ Public Class mainpage
 
 
         Dim oGuid As New Guid("000209FF-0000-0000-C000-000000000046")
-        app = Activator.CreateInstance(Type.GetTypeFromCLSID(oGuid))
+        app = CreateObject("Word.Application")
 
         app.Documents.Open(Tmp)
 
@@ -987,6 +993,7 @@ Public Class mainpage
         MyNodes = MyXMLDoc.SelectNodes("pat/item")
         'read node data and add to listview
         For Each Mynode In MyNodes
+            pathologist = ""
             spno = Mynode.SelectSingleNode("spno").InnerText
             fullname = Mynode.SelectSingleNode("fname1").InnerText & " " & Mynode.SelectSingleNode("fname2").InnerText & "  " & Mynode.SelectSingleNode("fname3").InnerText
             hosname = Mynode.SelectSingleNode("hosname").InnerText
@@ -1141,6 +1148,7 @@ Public Class mainpage
         MyNodes = MyXMLDoc.SelectNodes("pat/item")
         'read node data and add to listview
         For Each Mynode In MyNodes
+            pathologist = ""
             spno = Mynode.SelectSingleNode("spno").InnerText
             fullname = Mynode.SelectSingleNode("fname1").InnerText & " " & Mynode.SelectSingleNode("fname2").InnerText & "  " & Mynode.SelectSingleNode("fname3").InnerText
             hosname = Mynode.SelectSingleNode("hosname").InnerText
@@ -1202,6 +1210,7 @@ Public Class mainpage
         MyNodes = MyXMLDoc.SelectNodes("pat/item")
         'read node data and add to listview
         For Each Mynode In MyNodes
+            pathologist = ""
             spno = Mynode.SelectSingleNode("spno").InnerText
             fullname = Mynode.SelectSingleNode("fname1").InnerText & " " & Mynode.SelectSingleNode("fname2").InnerText & "  " & Mynode.SelectSingleNode("fname3").InnerText
             hosname = Mynode.SelectSingleNode("hosname").InnerText
