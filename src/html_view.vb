@@ -10,7 +10,6 @@ Public Class html_view
     End Sub
 
     Private Sub html_view_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        Me.Text = e_url
         WebBrowser1.Navigate(e_url)
     End Sub
 End Class

@@ -21,7 +21,7 @@ Public Module Window
         Return "http://127.0.0.1:" & port & "/"
     End Function
 
-    ' Runs body on a new thread, so that what a window leaves in its thread's queue stays there.
+    ' Runs body on a new thread, so that what a window leaves in its thread's queue stays there; then closes its windows.
     Public Sub OnUiThread(ByVal body As Action)
         Dim failure As Runtime.ExceptionServices.ExceptionDispatchInfo = Nothing
         Dim ui As New Threading.Thread(Sub()
@@ -29,6 +29,8 @@ Public Module Window
                                                body()
                                            Catch ex As Exception
                                                failure = Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex)
+                                           Finally
+                                               Application.Exit()
                                            End Try
                                        End Sub)
         ui.SetApartmentState(Threading.ApartmentState.STA)

@@ -200,13 +200,18 @@ Public Class mainpageTests
     End Sub
 
     <Fact>
-    Public Sub Job19And20_WebsiteAndMemberZoneOpenTheirPages()
+    Public Sub Job19_LabWebsiteOpensItsAddress()
         OnUiThread(Sub()
-                       Dim page As mainpage = Open()
-                       page.SYRINORcomToolStripMenuItem.PerformClick()
-                       page.SYRINORMemberZoneToolStripMenuItem.PerformClick()
-                       Assert.Equal({"http://www.lab-portal.example", Web() & "syrinor_system/login/login.php"},
-                                    Application.OpenForms.OfType(Of html_view).Select(Function(h) h.e_url).ToArray())
+                       Open().SYRINORcomToolStripMenuItem.PerformClick()
+                       Assert.Equal("http://www.lab-portal.example", Application.OpenForms.OfType(Of html_view).Single().e_url)
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job20_MemberZoneOpensTheSignInPage()
+        OnUiThread(Sub()
+                       Open().SYRINORMemberZoneToolStripMenuItem.PerformClick()
+                       Assert.Equal(Web() & "syrinor_system/login/login.php", Application.OpenForms.OfType(Of html_view).Single().e_url)
                    End Sub)
     End Sub
 
