@@ -14,9 +14,6 @@ Public Class class_spno
         MyXMLDoc.XmlResolver = Nothing
         MyXMLDoc.Load("C:\dravovel_pro\tmp_xml.xml")
         Dim Mynode As System.Xml.XmlNode = MyXMLDoc.SelectSingleNode("pat/item")
-        If Mynode Is Nothing Then
-            Exit Function
-        End If
         e_sp_sex = Mynode.SelectSingleNode("sex").InnerText
         e_age = Mynode.SelectSingleNode("age").InnerText
         e_sp_hn = Mynode.SelectSingleNode("hn").InnerText
