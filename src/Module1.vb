@@ -11,7 +11,6 @@ Module Module1
         E_NAME = args(1)
         E_SGROUP = args(2)
         E_LOCATION = args(3)
-        Application.EnableVisualStyles()
         Application.Run(New mainpage)
     End Sub
 End Module

@@ -19,10 +19,9 @@ Public Class Documents
         Me.app = app
     End Sub
 
-    Public Function Open(ByVal FileName As Object) As Document
+    Public Sub Open(ByVal FileName As Object)
         app.ActiveDocument = New Document With {.Content = IO.File.ReadAllText(FileName)}
-        Return app.ActiveDocument
-    End Function
+    End Sub
 
     Public Sub Close()
         app.ActiveDocument = Nothing
@@ -47,11 +46,7 @@ Public Class Selection
 
     Public Sub [GoTo](ByVal What As WdGoToItem, ByVal Name As String)
         Dim mark As String = "{\*\bkmkstart " & Name & "}"
-        Dim found As Integer = app.ActiveDocument.Content.IndexOf(mark)
-        If found < 0 Then
-            Throw New ArgumentException("The requested member of the collection does not exist: " & Name)
-        End If
-        position = found + mark.Length
+        position = app.ActiveDocument.Content.IndexOf(mark) + mark.Length
     End Sub
 
     ' Writes the text where the selection stands, in RTF: \, { and } escaped, line breaks as \par, other characters as \uN?

@@ -7,7 +7,6 @@ Public Module webservice
 
     Sub Main(ByVal args() As String)
         Start(CInt(args(0)))
-        Console.WriteLine("web-service stand-in on http://127.0.0.1:" & args(0) & "/")
         Threading.Thread.Sleep(Threading.Timeout.Infinite)
     End Sub
 
