@@ -23,6 +23,9 @@ Public Module Window
 
     ' Runs body on a new thread, so that what a window leaves in its thread's queue stays there; then closes its windows.
     Public Sub OnUiThread(ByVal body As Action)
+        ' A WebBrowser that Mono finalizes clears the flag that all of them share, so earlier tests' windows go first.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         Dim failure As Runtime.ExceptionServices.ExceptionDispatchInfo = Nothing
         Dim ui As New Threading.Thread(Sub()
                                            Try
