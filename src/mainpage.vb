@@ -114,7 +114,7 @@ Public Class mainpage
         Dim spno As String
         Dim charge As String
         Dim hn As String
-        create.create_file(WEB_PATH & "syrinor_system/webservice/web_ser_spdata_spname_spsurname.php?lo1=" & lo1 & "&lo2=" & lo2 & "&lo3=" & lo3 & "&lo4=" & lo4 & "&lo5=" & lo5 & "&sp_patname=" & txtName.Text & "&sp_patsurname=" & txSurname.Text)
+        create.create_file(WEB_PATH & "syrinor_system/webservice/web_ser_spdata_spname_spsurname.php?lo1=" & lo1 & "&lo2=" & lo2 & "&lo3=" & lo3 & "&lo4=" & lo4 & "&lo5=" & lo5 & "&sp_patname=" & Uri.EscapeDataString(txtName.Text) & "&sp_patsurname=" & Uri.EscapeDataString(txSurname.Text))
 
         'indicate variable we will use to address my XML data source.
         Dim MyXMLDoc As System.Xml.XmlDocument
@@ -342,7 +342,8 @@ Public Class mainpage
 
     End Function
 
-    Function color()
+    Function color(Optional ByVal ListView1 As ListView = Nothing)
+        If ListView1 Is Nothing Then ListView1 = Me.ListView1
         Dim i As Integer
         For i = 0 To ListView1.Items.Count - 1
             If ListView1.Items(i).SubItems(3).Text = "View Report" Then
@@ -487,7 +488,7 @@ Public Class mainpage
         Dim spno As String
         Dim charge As String
         Dim hn As String
-        create.create_file(WEB_PATH & "syrinor_system/webservice/web_ser_spdata_spno.php?lo1=" & lo1 & "&lo2=" & lo2 & "&lo3=" & lo3 & "&lo4=" & lo4 & "&lo5=" & lo5 & "&spno=" & TextBox2.Text)
+        create.create_file(WEB_PATH & "syrinor_system/webservice/web_ser_spdata_spno.php?lo1=" & lo1 & "&lo2=" & lo2 & "&lo3=" & lo3 & "&lo4=" & lo4 & "&lo5=" & lo5 & "&spno=" & Uri.EscapeDataString(TextBox2.Text))
 
         'indicate variable we will use to address my XML data source.
         Dim MyXMLDoc As System.Xml.XmlDocument
@@ -549,7 +550,7 @@ Public Class mainpage
         Dim spno As String
         Dim charge As String
         Dim hn As String
-        create.create_file(WEB_PATH & "syrinor_system/webservice/web_ser_spdata_hn.php?lo1=" & lo1 & "&lo2=" & lo2 & "&lo3=" & lo3 & "&lo4=" & lo4 & "&lo5=" & lo5 & "&hn=" & txtHN.Text)
+        create.create_file(WEB_PATH & "syrinor_system/webservice/web_ser_spdata_hn.php?lo1=" & lo1 & "&lo2=" & lo2 & "&lo3=" & lo3 & "&lo4=" & lo4 & "&lo5=" & lo5 & "&hn=" & Uri.EscapeDataString(txtHN.Text))
 
         'indicate variable we will use to address my XML data source.
         Dim MyXMLDoc As System.Xml.XmlDocument
@@ -829,7 +830,7 @@ Public Class mainpage
     Function find_result_online(ByVal sp_code As String, ByVal table_name As String) As String
         Dim tmp As String
         Dim readweb As New read_web_html
-        tmp = readweb.readweb(WEB_PATH & "syrinor_system/webservice/web_ser_result_spno.php?spno=" & sp_code & "&tablename=" & sp_code.Substring(0, 3))
+        tmp = readweb.readweb(WEB_PATH & "syrinor_system/webservice/web_ser_result_spno.php?spno=" & sp_code & "&tablename=" & table_name)
 
         Return tmp
     End Function
@@ -978,7 +979,7 @@ Public Class mainpage
         Dim spno As String
         Dim charge As String
         Dim hn As String
-        create.create_file(WEB_PATH & "syrinor_system/webservice/web_ser_result_search.php?lo1=" & lo1 & "&lo2=" & lo2 & "&lo3=" & lo3 & "&lo4=" & lo4 & "&lo5=" & lo5 & "&search_txt=" & TextBox1.Text & "&result_table=" & table_search & "&date1=" & date1 & "&date2=" & date2)
+        create.create_file(WEB_PATH & "syrinor_system/webservice/web_ser_result_search.php?lo1=" & lo1 & "&lo2=" & lo2 & "&lo3=" & lo3 & "&lo4=" & lo4 & "&lo5=" & lo5 & "&search_txt=" & Uri.EscapeDataString(TextBox1.Text) & "&result_table=" & table_search & "&date1=" & date1 & "&date2=" & date2)
         TextBox5.Text = WEB_PATH & "syrinor_system/webservice/web_ser_result_search.php?lo1=" & lo1 & "&lo2=" & lo2 & "&lo3=" & lo3 & "&lo4=" & lo4 & "&lo5=" & lo5 & "&search_txt=" & TextBox1.Text & "&result_table=" & table_search & "&date1=" & date1 & "&date2=" & date2
         'indicate variable we will use to address my XML data source.
         Dim MyXMLDoc As System.Xml.XmlDocument
@@ -1240,7 +1241,7 @@ Public Class mainpage
         Next
 
 
-        Call color()
+        Call color(ListView5)
     End Function
 
     Private Sub ListView4_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView4.SelectedIndexChanged

@@ -221,6 +221,9 @@ Public Class mainpageTests
                        Dim page As mainpage = SearchCarcinoma()
                        Assert.Equal({"S56-00013", "CY56-0007"}, Column(page.ListView4, 0))
                        Assert.Equal("ค้นพบทั้งหมดจำนวน 2 ราย", page.Label6.Text)
+                       page.TextBox1.Text = "ER+"
+                       page.Button4.PerformClick()
+                       Assert.Equal({"S56-00013"}, Column(page.ListView4, 0))
                    End Sub)
     End Sub
 
@@ -263,6 +266,7 @@ Public Class mainpageTests
                        Assert.Equal({Web() & ReportPage & "S56-00013&suser=somchai", Web() & ReportPage & "CY56-0007&suser=somchai"}, shown.Cast(Of html_view).Select(Function(h) h.e_url).ToArray())
                        Assert.Contains("invasive ductal carcinoma", File.ReadAllText(Exported("S56-00013")))
                        Assert.Contains("Cytological Report", File.ReadAllText(Exported("CY56-0007")))
+                       Assert.Contains("metastatic carcinoma", File.ReadAllText(Exported("CY56-0007")))
                    End Sub)
     End Sub
 

@@ -72,7 +72,7 @@ Public Module webservice
                     New XElement("prove_time", Field(s, "reporttime"))))).ToString
             Case "web_ser_result_spno.php"
                 contentType = "text/plain; charset=utf-8"
-                Return String.Concat(Specimens().Where(Function(s) Field(s, "spno") = q("spno")).Select(Function(s) "<macro>Pathological Diagnosis: " & Field(s, "diag") &
+                Return String.Concat(Specimens().Where(Function(s) Field(s, "spno") = q("spno") AndAlso Field(s, "spno").Split("-"c)(0) = q("tablename")).Select(Function(s) "<macro>Pathological Diagnosis: " & Field(s, "diag") &
                     " Macroscopic examination: " & Field(s, "macro") & " Microscopic examination: " & Field(s, "micro") & "</macro>"))
         End Select
         contentType = "text/html; charset=utf-8"
