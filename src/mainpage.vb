@@ -1,4 +1,3 @@
-Imports WindowsApplication1.class_cut_txt
 Imports Word = Microsoft.Office.Interop.Word
 
 
@@ -8,7 +7,6 @@ Public Class mainpage
     Dim lo3 As String
     Dim lo4 As String
     Dim lo5 As String
-    Private cut As New class_cut_txt()
 
     Private Sub mainpage_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If e.CloseReason <> CloseReason.ApplicationExitCall Then Application.Exit()
@@ -701,7 +699,6 @@ Public Class mainpage
         Dim save_path As String = print_file_path(spno)
 
 
-        Dim oGuid As New Guid("000209FF-0000-0000-C000-000000000046")
         app = CreateObject("Word.Application")
 
         app.Documents.Open(Tmp)
