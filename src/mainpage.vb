@@ -683,7 +683,7 @@ Public Class mainpage
 
 
 
-        Dim report_date As String = tmp_reportdate.Day & "/" & tmp_reportdate.Month & "/" & (Val(tmp_reportdate.Year) + 543)
+        Dim report_date As String = tmp_reportdate.Day & "/" & tmp_reportdate.Month & "/" & (tmp_reportdate.Year + 543)
         If hn = "" Then
             hn = "."
         End If
@@ -960,7 +960,7 @@ Public Class mainpage
         search_diag_result("FN" & calyear, showdate1, showdate2)
         search_diag_result("CY" & calyear, showdate1, showdate2)
 
-        Label6.Text = "ค้นพบทั้งหมดจำนวน " & CStr(ListView4.Items.Count) & " ราย"
+        Label6.Text = "ค้นพบทั้งหมดจำนวน " & ListView4.Items.Count & " ราย"
     End Sub
 
     Function search_diag_result(ByVal table_search As String, ByVal date1 As String, ByVal date2 As String)
