@@ -797,20 +797,20 @@ Public Class mainpage
         Dim temp_result As String
         Dim physician As String
         Dim pathologist_name As String
-        Dim temp As New class_cut_txt
+        Dim cut_txt As New class_cut_txt
 
         temp_result = find_result_online(sp_code, Temp_result_table)
         spno = fullname
         charge = chage
 
-        temp_result = temp.findDataBetween("<macro>", "</macro>", temp_result)
-        diag = temp.findDataBetween("Pathological Diagnosis:", "Macroscopic examination:", temp_result)
-        macro = temp.findDataBetween("Macroscopic examination:", "Microscopic examination:", temp_result)
-        micro = temp.searchData_after(temp_result, "Microscopic examination:")
+        temp_result = cut_txt.findDataBetween("<macro>", "</macro>", temp_result)
+        diag = cut_txt.findDataBetween("Pathological Diagnosis:", "Macroscopic examination:", temp_result)
+        macro = cut_txt.findDataBetween("Macroscopic examination:", "Microscopic examination:", temp_result)
+        micro = cut_txt.searchData_after(temp_result, "Microscopic examination:")
 
-        diag = temp.stripHTML(diag)
-        macro = temp.stripHTML(macro)
-        micro = temp.stripHTML(micro)
+        diag = cut_txt.stripHTML(diag)
+        macro = cut_txt.stripHTML(macro)
+        micro = cut_txt.stripHTML(micro)
         pathologist_name = pathologist
 
         Dim class_spno As New class_spno
