@@ -1,9 +1,9 @@
-' One test a job of ../shared/JOBS.md, then the branches and error paths those jobs rest on.
+' One test for each thing the window does, then the branches and error paths those rest on.
 Public Class mainpageTests
     Private Const ReportPage As String = "syrinor_system/result/kks_report.php?labno="
 
     <Fact>
-    Public Sub Job01_StartedProgramOpensTheWindowForTheUserAtTheConfiguredWebPath()
+    Public Sub StartedProgramOpensTheWindowForTheUserAtTheConfiguredWebPath()
         NewRunFolder()
         Dim here As String = AppDomain.CurrentDomain.BaseDirectory
         For Each part In Directory.GetFiles(here, "*.dll").Concat({Path.Combine(here, "WindowsApplication1.exe")})
@@ -20,7 +20,7 @@ Public Class mainpageTests
     End Sub
 
     <Fact>
-    Public Sub Job02_UserDetailShowsTheUserAndHisHospitals()
+    Public Sub UserDetailShowsTheUserAndHisHospitals()
         OnUiThread(Sub()
                        Dim page As mainpage = Open()
                        Assert.Equal({"somchai", "Somchai Jaidee", "staff", "H01"}, Column(page.ListView3, 1))
@@ -30,12 +30,12 @@ Public Class mainpageTests
     End Sub
 
     <Fact>
-    Public Sub Job03_ReceiveDatesOfSpecimensInWorkOnStart()
+    Public Sub ReceiveDatesOfSpecimensInWorkOnStart()
         OnUiThread(Sub() Assert.Equal({"2556-02-10", "2556-02-03"}, Column(Open().ListView2, 0)))
     End Sub
 
     <Fact>
-    Public Sub Job04_ShowAllReceiveDates()
+    Public Sub ShowAllReceiveDates()
         OnUiThread(Sub()
                        Dim page As mainpage = Open()
                        page.Button7.PerformClick()
@@ -44,7 +44,7 @@ Public Class mainpageTests
     End Sub
 
     <Fact>
-    Public Sub Job05_DoubleClickedDateShowsThatDaysSpecimens()
+    Public Sub DoubleClickedDateShowsThatDaysSpecimens()
         OnUiThread(Sub()
                        Dim page As mainpage = Open()
                        SelectRow(page.ListView2, "2556-02-10")
@@ -54,7 +54,7 @@ Public Class mainpageTests
     End Sub
 
     <Fact>
-    Public Sub Job06_SearchByFirstNameAndSurname()
+    Public Sub SearchByFirstNameAndSurname()
         OnUiThread(Sub()
                        Dim page As mainpage = Open()
                        page.txtName.Text = "สม"
@@ -66,7 +66,7 @@ Public Class mainpageTests
     End Sub
 
     <Fact>
-    Public Sub Job07_SearchBySpNo()
+    Public Sub SearchBySpNo()
         OnUiThread(Sub()
                        Dim page As mainpage = Open()
                        page.TextBox2.Text = "S56-0001"
@@ -76,7 +76,7 @@ Public Class mainpageTests
     End Sub
 
     <Fact>
-    Public Sub Job08_SearchByHn()
+    Public Sub SearchByHn()
         OnUiThread(Sub()
                        Dim page As mainpage = Open()
                        page.txtHN.Text = "HN2002"
@@ -86,7 +86,7 @@ Public Class mainpageTests
     End Sub
 
     <Fact>
-    Public Sub Job09_SeventyFivePercentViewShowsTheUsersSpecimensWaitingForApproval()
+    Public Sub SeventyFivePercentViewShowsTheUsersSpecimensWaitingForApproval()
         OnUiThread(Sub()
                        Dim page As mainpage = Open()
                        page.Button2.PerformClick()
@@ -95,7 +95,7 @@ Public Class mainpageTests
     End Sub
 
     <Fact>
-    Public Sub Job10_HundredPercentViewByReceiveDate()
+    Public Sub HundredPercentViewByReceiveDate()
         OnUiThread(Sub()
                        Dim page As mainpage = Open()
                        page.Button3.PerformClick()
@@ -104,7 +104,7 @@ Public Class mainpageTests
     End Sub
 
     <Fact>
-    Public Sub Job11_HundredPercentViewByReportTime()
+    Public Sub HundredPercentViewByReportTime()
         OnUiThread(Sub()
                        Dim page As mainpage = Open()
                        page.Button5.PerformClick()
@@ -113,7 +113,7 @@ Public Class mainpageTests
     End Sub
 
     <Fact>
-    Public Sub Job12_StatusPathologistAndColourOfEachRow()
+    Public Sub StatusPathologistAndColourOfEachRow()
         OnUiThread(Sub()
                        Dim page As mainpage = Open()
                        page.Button17.PerformClick()
@@ -126,7 +126,7 @@ Public Class mainpageTests
     End Sub
 
     <Fact>
-    Public Sub Job13_ViewResultOpensTheReportPage()
+    Public Sub ViewResultOpensTheReportPage()
         OnUiThread(Sub()
                        Dim page As mainpage = Open()
                        page.Button3.PerformClick()
@@ -137,7 +137,7 @@ Public Class mainpageTests
     End Sub
 
     <Fact>
-    Public Sub Job14_SpecialStainListOpensTheOrderPage()
+    Public Sub SpecialStainListOpensTheOrderPage()
         OnUiThread(Sub()
                        Dim page As mainpage = Open()
                        page.Button2.PerformClick()
@@ -148,7 +148,7 @@ Public Class mainpageTests
     End Sub
 
     <Fact>
-    Public Sub Job15_CreateWordFileFillsTheTemplateFromTheWebService()
+    Public Sub CreateWordFileFillsTheTemplateFromTheWebService()
         OnUiThread(Sub()
                        Dim page As mainpage = Open()
                        page.Button3.PerformClick()
@@ -165,7 +165,7 @@ Public Class mainpageTests
     End Sub
 
     <Fact>
-    Public Sub Job16_BorrowSlidesOpensTheSlideRequestPage()
+    Public Sub BorrowSlidesOpensTheSlideRequestPage()
         OnUiThread(Sub()
                        Dim page As mainpage = Open()
                        page.Button3.PerformClick()
@@ -176,7 +176,7 @@ Public Class mainpageTests
     End Sub
 
     <Fact>
-    Public Sub Job17_OpenExportFolderStartsTheFileManagerOnIt()
+    Public Sub OpenExportFolderStartsTheFileManagerOnIt()
         OnUiThread(Sub()
                        Dim page As mainpage = Open()
                        page.Button1.PerformClick()
@@ -191,7 +191,7 @@ Public Class mainpageTests
     End Sub
 
     <Fact>
-    Public Sub Job18_AboutProgramShowsTheScreenDialog()
+    Public Sub AboutProgramShowsTheScreenDialog()
         OnUiThread(Sub()
                        Dim page As mainpage = Open()
                        Dim shown As List(Of Form) = Answering(Sub() page.AboutProgramToolStripMenuItem.PerformClick())
@@ -200,7 +200,7 @@ Public Class mainpageTests
     End Sub
 
     <Fact>
-    Public Sub Job19_LabWebsiteOpensItsAddress()
+    Public Sub LabWebsiteOpensItsAddress()
         OnUiThread(Sub()
                        Open().SYRINORcomToolStripMenuItem.PerformClick()
                        Assert.Equal("http://www.lab-portal.example", Application.OpenForms.OfType(Of html_view).Single().e_url)
@@ -208,7 +208,7 @@ Public Class mainpageTests
     End Sub
 
     <Fact>
-    Public Sub Job20_MemberZoneOpensTheSignInPage()
+    Public Sub MemberZoneOpensTheSignInPage()
         OnUiThread(Sub()
                        Open().SYRINORMemberZoneToolStripMenuItem.PerformClick()
                        Assert.Equal(Web() & "syrinor_system/login/login.php", Application.OpenForms.OfType(Of html_view).Single().e_url)
@@ -216,7 +216,7 @@ Public Class mainpageTests
     End Sub
 
     <Fact>
-    Public Sub Job21_DiagnosisSearchFindsTheUsersSpecimensOfEveryTableAndCountsThem()
+    Public Sub DiagnosisSearchFindsTheUsersSpecimensOfEveryTableAndCountsThem()
         OnUiThread(Sub()
                        Dim page As mainpage = SearchCarcinoma()
                        Assert.Equal({"S56-00013", "CY56-0007"}, Column(page.ListView4, 0))
@@ -243,7 +243,7 @@ Public Class mainpageTests
     End Function
 
     <Fact>
-    Public Sub Job22_SelectedRowShowsTheHistoryOfItsHn()
+    Public Sub SelectedRowShowsTheHistoryOfItsHn()
         OnUiThread(Sub()
                        Dim page As mainpage = SearchCarcinoma()
                        SelectRow(page.ListView4, "S56-00013")
@@ -252,7 +252,7 @@ Public Class mainpageTests
     End Sub
 
     <Fact>
-    Public Sub Job23_HtmlAndWordFromTheStatLists()
+    Public Sub HtmlAndWordFromTheStatLists()
         OnUiThread(Sub()
                        Dim page As mainpage = SearchCarcinoma()
                        SelectRow(page.ListView4, "S56-00013")
@@ -271,7 +271,7 @@ Public Class mainpageTests
     End Sub
 
     <Fact>
-    Public Sub Job24_EndDateFollowsTheStartDate()
+    Public Sub EndDateFollowsTheStartDate()
         OnUiThread(Sub()
                        Dim page As mainpage = Open()
                        page.TextBox3.Text = "2556-03-01"
@@ -280,7 +280,7 @@ Public Class mainpageTests
     End Sub
 
     <Fact>
-    Public Sub Job25_BannerIsTheAdPageForTheUser()
+    Public Sub BannerIsTheAdPageForTheUser()
         OnUiThread(Sub()
                        NewRunFolder()
                        WEB_PATH = Web()
@@ -293,7 +293,7 @@ Public Class mainpageTests
     End Sub
 
     <Fact>
-    Public Sub Job26_ClosingTheWindowEndsTheProgram()
+    Public Sub ClosingTheWindowEndsTheProgram()
         OnUiThread(Sub()
                        Dim page As mainpage = Open()
                        page.SYRINORMemberZoneToolStripMenuItem.PerformClick()
